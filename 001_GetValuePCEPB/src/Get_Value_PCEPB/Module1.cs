@@ -1,0 +1,70 @@
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using System;
+using System.Collections.ObjectModel;
+using System.IO.Ports;
+
+namespace Get_Value_PCEPB
+{
+	[StandardModule]
+	internal sealed class Module1
+	{
+		[STAThread]
+		public static void Main()
+		{
+			ReadOnlyCollection<string> commandLineArgs = My.MyProject.Application.CommandLineArgs;
+			if (commandLineArgs.Count != 1)
+			{
+				Console.WriteLine("Start with \"Get_Value_PCEPB.exe COMn\" with the virtual COM-Port of your scale");
+				return;
+			}
+			string text = "";
+			SerialPort serialPort = null;
+			try
+			{
+				serialPort = My.MyProject.Computer.Ports.OpenSerialPort(commandLineArgs[0]);
+				serialPort.ReadTimeout = 10000;
+				while (true)
+				{
+					serialPort.Write("Sx\r\n");
+					// A reply is accepted only once two consecutive reads are identical, so an
+					// unstable reading is discarded. A read that times out throws and ends in the
+					// error text.
+					string text2 = serialPort.ReadLine().Replace("\0", "");
+					if (Operators.CompareString(text2, null, false) == 0 || Operators.CompareString(text2, text, false) == 0)
+					{
+						break;
+					}
+					text = text2;
+				}
+				// Signs, spaces and the kg unit are stripped, so a negative reading prints as
+				// positive.
+				text = text.Replace("+", "").Replace("-", "").Replace(" ", "")
+					.ToLower()
+					.Replace("kg", "");
+				if (text.Contains("g"))
+				{
+					double num = Conversions.ToDouble(text.Replace("g", ""));
+					// Grams become kilograms, e.g. "1250g" gives 1.25; a decimal comma is replaced
+					// by a point so the output is culture-independent.
+					text = (num / 1000.0).ToString().Replace(",", ".");
+				}
+			}
+			catch (Exception ex)
+			{
+				ProjectData.SetProjectError(ex);
+				Exception ex2 = ex;
+				text = "ERROR: " + ex2.Message;
+				ProjectData.ClearProjectError();
+			}
+			finally
+			{
+				if (serialPort != null)
+				{
+					serialPort.Close();
+				}
+			}
+			Console.Write(text);
+		}
+	}
+}

@@ -1,0 +1,55 @@
+Partial Class frmCSV2Shipcloud
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents TimerScandir As System.Windows.Forms.Timer
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdStartWorker As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdStopWorker As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tabTabmain As System.Windows.Forms.TabControl
+    Friend WithEvents tabLabel As System.Windows.Forms.TabPage
+    Friend WithEvents grdLabels As System.Windows.Forms.DataGridView
+    Friend WithEvents tabProtokoll As System.Windows.Forms.TabPage
+    Friend WithEvents tabKonfiguration As System.Windows.Forms.TabPage
+    Friend WithEvents TimerProgress As System.Windows.Forms.Timer
+    Friend WithEvents ShippingsBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents DataSetShippings As CSV2Shipcloud.DataSetShippings
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents DateiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BeendenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HilfeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ÜberCSV2ShipcloudToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lstBoxLog As DataGridView
+    Friend WithEvents colDate As DataGridViewTextBoxColumn
+    Friend WithEvents colLevel As DataGridViewTextBoxColumn
+    Friend WithEvents colText As DataGridViewTextBoxColumn
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents cmdPrint As ToolStripButton
+    Friend WithEvents tabControlKonfiguration As TabControl
+    Friend WithEvents tabKonfigurationGrundeinstellungen As TabPage
+    Friend WithEvents tabKonfigurationVerarbeitungsoptionen As TabPage
+    Friend WithEvents grpVerarbeitungsoptionen As GroupBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents txtScanInterval As TextBox
+    Friend WithEvents chkAutoOpen As CheckBox
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents cmdCheckApi As Button
+    Friend WithEvents Label4 As Label
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents chkHoldOnError As CheckBox
+    Friend WithEvents chkAutostart As CheckBox
+    Friend WithEvents cmdArbeitsverzeichnis As Button
+    Friend WithEvents Label3 As Label
+    Friend WithEvents txtArbeitsverzeichnis As TextBox
+    Friend WithEvents cmdInput As Button
+    Friend WithEvents Label1 As Label
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmCSV2Shipcloud
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtInput As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtTimeoutOwnScript As System.Windows.Forms.TextBox
+    Friend WithEvents rdiOwnScriptSync As System.Windows.Forms.RadioButton
+    Friend WithEvents rdiOwnScriptAsync As System.Windows.Forms.RadioButton
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtOwnScriptParam As System.Windows.Forms.TextBox
+    Friend WithEvents chkOwnScript As System.Windows.Forms.CheckBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtOwnScriptProgram As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents grpDruckoptionen As System.Windows.Forms.GroupBox
+    Friend WithEvents chkAutodruck As System.Windows.Forms.CheckBox
+    Friend WithEvents txtDruckCustom As System.Windows.Forms.TextBox
+    Friend WithEvents rdiDruckCustom As System.Windows.Forms.RadioButton
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents cmbPrintOption As System.Windows.Forms.ComboBox
+    Friend WithEvents lblAusgabeoption As System.Windows.Forms.Label
+    Friend WithEvents lstPrinters As System.Windows.Forms.ComboBox
+    Friend WithEvents rdiDruckerwahl As System.Windows.Forms.RadioButton
+    Friend WithEvents rdiDruckdialog As System.Windows.Forms.RadioButton
+    Friend WithEvents rdiDruckDefault As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkTrimValues As System.Windows.Forms.CheckBox
+    Friend WithEvents rdiLabelerstellungIgnore0 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdiLabelerstellungManual2 As System.Windows.Forms.RadioButton
+    Friend WithEvents cmdCreateLabel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TimerUpdateCheck As System.Windows.Forms.Timer
+    Friend WithEvents cmbMinQuality As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cmdPrintEinlieferungliste As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label10 As Label
+    Friend WithEvents txtMailFilter As TextBox
+    Friend WithEvents chkPackstationAuto As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuChangelog As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkAskAlways As System.Windows.Forms.RadioButton
+    Friend WithEvents chkAskIfEmpty As System.Windows.Forms.RadioButton
+    Friend WithEvents chkAskNever As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxLicense As GroupBox
+    Friend WithEvents txtComputerID As TextBox
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Label11 As Label
+    Friend WithEvents cmdCheckLic As Button
+    Friend WithEvents Label12 As Label
+    Friend WithEvents txtLicense As TextBox
+End Class
