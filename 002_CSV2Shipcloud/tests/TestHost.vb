@@ -176,3 +176,23 @@ Public Class ModalAnswers
         timer.Dispose()
     End Sub
 End Class
+
+Public Module Shipments
+    ''' <summary>
+    ''' Adds a complete shipment row as the new-shipment button does and sets the given columns
+    ''' ("Name=Value") over the defaults.
+    ''' </summary>
+    Public Function AddShipment(form As frmCSV2Shipcloud, ParamArray fields As String()) As DataSetShippings.ShippingsRow
+        Dim row = form.DataSetShippings.Shippings.AddShippingsRow(
+            "dhl", "", "Eva", "Muster", "", "Hauptstraße", "5", "Dresden", "01067", "", "DE", "20", "10", "30", "2",
+            "R-1", "", "", "", "", "", "", False, "", "", "", "standard", "", "",
+            "", "EUR", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "",
+            "", "", "", "", "", "", "", "", Date.MinValue, Date.MinValue, False, "")
+        For Each field In fields
+            Dim parts = field.Split({"="c}, 2)
+            row(parts(0)) = parts(1)
+        Next
+        form.DataSetShippings.AcceptChanges()
+        Return row
+    End Function
+End Module
