@@ -99,4 +99,159 @@ Public Class ShippingApiTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PrintButtonUsesTheChosenPrintSetting()
+        ResetEnvironment()
+        Dim form = OpenMainForm()
+        Try
+            Dim row = AddShipment(form, "Reference_Number=R-710")
+            CreateLabels(form, row)
+            Dim noLabel = AddShipment(form, "Reference_Number=R-711")
+            Settings.SelectedPrinter = "Lager 2"
+            For Each setting In {1, 2, 3}
+                Settings.PrintSetting = setting
+                Settings.PrintCustom = "SumatraPDF.exe -custom %LABELPDF%"
+                SelectRows(form, row, noLabel)
+                form.cmdPrint.PerformClick()
+            Next
+            Pump(Function() File.ReadAllLines(StandinRecord).Length >= 3, 5000)
+            Assert.Equal({"SumatraPDF.exe " & row.Label_Path & " -print-dialog -exit-when-done -print-settings ",
+                          "SumatraPDF.exe " & row.Label_Path & " -print-to Lager 2 -exit-when-done -print-settings ",
+                          "SumatraPDF.exe -custom " & row.Label_Path}, File.ReadAllLines(StandinRecord))
+        Finally
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OwnScriptRunsAfterTheLabelWithItsPlaceholders()
+        Dim root = ResetEnvironment()
+        Dim script = Path.Combine(root, "own.sh")
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "printf '%s|' ""$@"" > " & Path.Combine(root, "own.txt") & vbLf)
+        Shell("chmod +x " & script, AppWinStyle.Hide, True)
+        Settings.UseOwnScript = True
+        Settings.OwnScript = script
+        Settings.OwnScriptParam = "%TRACKNR% %REFERENZ% %CARRIER% %LASTNAME% %COMPANY%"
+        Settings.OwnScriptSync = 1
+        Settings.OwnScriptTimeout = 10000
+        Dim form = OpenMainForm()
+        Try
+            Dim row = AddShipment(form, "Reference_Number=R-720", "To_Company=Acme")
+            CreateLabels(form, row)
+            Assert.Equal(row.Tracking_Number & "|R-720|dhl|Muster|Acme|", File.ReadAllText(Path.Combine(root, "own.txt")))
+        Finally
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CancelResetsTheRowAndDeletesTheLabel()
+        ResetEnvironment()
+        Using answers As New ModalAnswers(DialogResult.Yes)
+            Dim form = OpenMainForm(answers)
+            Try
+                Dim row = AddShipment(form, "Reference_Number=R-730")
+                CreateLabels(form, row)
+                Dim labelFile = row.Label_Path
+                Assert.True(File.Exists(labelFile))
+
+                SelectRows(form, row)
+                form.cmdCancelShippings.PerformClick()
+
+                Assert.False(row.Label_Created)
+                Assert.Equal("", row.Shipcloud_ID)
+                Assert.Equal("", row.Label_Path)
+                Assert.Equal("", row.Tracking_Number)
+                Assert.Equal("", row.Label_Created_Date)
+                Assert.False(File.Exists(labelFile))
+            Finally
+                form.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancellingAnUnknownShipmentKeepsTheRowAndShowsTheError()
+        ResetEnvironment()
+        Using answers As New ModalAnswers(DialogResult.Yes)
+            Dim form = OpenMainForm(answers)
+            Try
+                Dim row = AddShipment(form, "Shipcloud_ID=0000unknown", "Label_Created=True")
+                SelectRows(form, row)
+                form.cmdCancelShippings.PerformClick()
+                Assert.Equal("0000unknown", row.Shipcloud_ID)
+                Assert.True(row.Label_Created)
+                Assert.Contains("Shipment id not found.", row.ShipcloudError)
+            Finally
+                form.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PickupIsBookedOnceForTheOpenShipmentsOfTheCarrier()
+        ResetEnvironment()
+        Using answers As New ModalAnswers()
+            Dim form = OpenMainForm(answers)
+            Try
+                CreateLabels(form, AddShipment(form, "Carrier=hermes"))
+                answers.OnDialog(Of frmPickupRequest)(Sub(dialog)
+                                                          dialog.lstCarrier.Text = "hermes"
+                                                          dialog.OK_Button.PerformClick()
+                                                          If dialog.Visible Then dialog.Cancel_Button.PerformClick()
+                                                      End Sub)
+                form.cmdPickupRequest.PerformClick()
+                Assert.Contains(answers.Messages, Function(m) m.Caption = "Pickuprequest erstellt")
+
+                form.cmdPickupRequest.PerformClick()
+                Assert.Contains(answers.Messages, Function(m) m.Caption = "Pickuprequest nicht erfolgreich" AndAlso m.Text.StartsWith("Es konnten keine offenen Sendungen"))
+                Assert.Equal("hermes", Settings.LastPickupcarrier)
+            Finally
+                form.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ApiErrorEndsInTheRowsError()
+        ResetEnvironment()
+        Dim form = OpenMainForm()
+        Try
+            Dim row = AddShipment(form, "Service=express_by_donkey")
+            CreateLabels(form, row)
+            Assert.False(row.Label_Created)
+            Assert.Contains("service 'express_by_donkey' is not offered by dhl", row.ShipcloudError)
+            Assert.Equal(Color.Red, form.grdLabels.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = row.ID).Cells("ShipcloudError").Style.BackColor)
+        Finally
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RowsThatCannotBeSentAreNotSent()
+        ResetEnvironment()
+        Settings.TrimValues = False
+        Dim form = OpenMainForm()
+        Try
+            Dim noCity = AddShipment(form, "To_City=")
+            Dim zeroWeight = AddShipment(form, "Package_Weight=0")
+            Dim longName = AddShipment(form, "To_First_Name=Maximilian-Alexander", "To_Last_Name=Mustermann")
+            Dim longCompany = AddShipment(form, "To_Company=Allgemeine Versandgesellschaft mbH")
+            CreateLabels(form, noCity, zeroWeight, longName, longCompany)
+            For Each row In {noCity, zeroWeight, longName, longCompany}
+                Assert.False(row.Label_Created)
+                Assert.Equal("", row.Shipcloud_ID)
+            Next
+            Assert.Equal("", noCity.ShipcloudError)
+            Assert.Equal("", longCompany.ShipcloudError)
+
+            Settings.TrimValues = True
+            CreateLabels(form, longName, longCompany)
+            Assert.StartsWith("Vorname + Nachname zu lang", longName.ShipcloudError)
+            Assert.True(longCompany.Label_Created)
+        Finally
+            form.Close()
+        End Try
+    End Sub
+
 End Class

@@ -166,7 +166,9 @@ Public Class ModalAnswers
                 form.DialogResult = Answer
             ElseIf actions.ContainsKey(form.GetType) Then
                 handled.Add(form)
-                actions(form.GetType)(form)
+                Dim dialog = form
+                AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then handled.Remove(dialog)
+                form.BeginInvoke(Sub() actions(dialog.GetType)(dialog))
             End If
         Next
     End Sub
