@@ -5,6 +5,8 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build CSV2Shipcloud.slnx -nologo -v q
 scratch=$(mktemp -d)
+# German Windows as the program's home: culture de-DE, ANSI code page Windows-1252 (see .ci/run).
+export LANG=de_DE.ISO-8859-1 DOTNET_CLI_UI_LANGUAGE=en
 export XDG_CONFIG_HOME="$scratch/config" XDG_DATA_HOME="$scratch/data" MONO_IOMAP=all
 export STANDIN_RECORD="$scratch/standin_record.txt" PATH="$PWD/stubs:$PATH"
 bash stubs/standins.sh start

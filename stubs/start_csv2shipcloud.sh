@@ -18,6 +18,8 @@ work=${CSV2SHIPCLOUD_WORKDIR:-/tmp/csv2shipcloud-run}
 mkdir -p "$work"
 ln -sf "$root/stubs/scale/get_scale_value.cmd" "$work/get_scale_value.cmd"
 export PATH="$root/stubs:$PATH" MONO_IOMAP=all
+# German Windows as the program's home, where that locale is installed (see .ci/run).
+if locale -a 2>/dev/null | grep -qi "^de_DE\.iso88591$"; then export LANG=de_DE.ISO-8859-1; fi
 cd "$work"
 if [ -n "${DISPLAY:-}" ]; then
   mono "$bin/CSV2Shipcloud.exe" "$@"
