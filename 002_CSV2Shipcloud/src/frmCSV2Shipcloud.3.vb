@@ -41,6 +41,17 @@ Partial Public Class frmCSV2Shipcloud
                     ' stay in the input folder and are warned about on every tick.
                     If dra.Extension.ToLower = ".csv" Or dra.Extension.ToLower = ".txt" Or dra.Extension.ToLower = ".tsv" Then
 
+                        ' The setting must be exactly "UTF-8" or "ASCII". Any other value,
+                        ' including a different case, falls back to the system's ANSI code page.
+                        Dim Encoding As System.Text.Encoding
+                        If My.Settings.CSVImpEncoding = "UTF-8" Then
+                            Encoding = System.Text.Encoding.UTF8
+                        ElseIf My.Settings.CSVImpEncoding = "ASCII" Then
+                            Encoding = System.Text.Encoding.ASCII
+                        Else
+                            Encoding = System.Text.Encoding.Default
+                        End If
+
                         'Move to Workdir 
                         Try
                             ' Ensures a trailing backslash before the file name is appended. An
@@ -61,12 +72,13 @@ Partial Public Class frmCSV2Shipcloud
 
                             ' The configured header line goes first, so ReadHeaderRecord takes it
                             ' as the column names. A setting of one character or less after
-                            ' trimming is ignored.
+                            ' trimming is ignored. The file is read and written in the import
+                            ' encoding, so its other characters stay as they are.
                             If My.Settings.CSVInHeader.Trim.Length > 1 Then
                                 Log("CSVInHeader: " & My.Settings.CSVInHeader.Trim, LogType.Log_Info)
-                                Dim strFile As String = File.ReadAllText(strNewFile)
+                                Dim strFile As String = File.ReadAllText(strNewFile, Encoding)
                                 strFile = My.Settings.CSVInHeader.Trim & vbCrLf & strFile
-                                File.WriteAllText(strNewFile, strFile)
+                                File.WriteAllText(strNewFile, strFile, Encoding)
                             End If
 
                         Catch ex As Exception
@@ -77,17 +89,6 @@ Partial Public Class frmCSV2Shipcloud
                         ' is still locked), the exception ends the whole loop in the outer catch,
                         ' and the remaining files wait for the next tick.
                         Dim fsIn As New FileStream(dra.FullName, FileMode.Open)
-
-                        ' The setting must be exactly "UTF-8" or "ASCII". Any other value,
-                        ' including a different case, falls back to the system's ANSI code page.
-                        Dim Encoding As System.Text.Encoding
-                        If My.Settings.CSVImpEncoding = "UTF-8" Then
-                            Encoding = System.Text.Encoding.UTF8
-                        ElseIf My.Settings.CSVImpEncoding = "ASCII" Then
-                            Encoding = System.Text.Encoding.ASCII
-                        Else
-                            Encoding = System.Text.Encoding.Default
-                        End If
 
                         Dim myCSV As New CsvReader(fsIn, Encoding)
                         myCSV.ValueSeparator = My.Settings.ValueSeparatorCSVIn

@@ -2158,7 +2158,6 @@ Partial Class frmCSV2Shipcloud
         Me.txtValueSeparatorCSVIn.Name = "txtValueSeparatorCSVIn"
         Me.txtValueSeparatorCSVIn.Size = New System.Drawing.Size(43, 26)
         Me.txtValueSeparatorCSVIn.TabIndex = 14
-        Me.txtValueSeparatorCSVIn.Text = ";"
         '
         'MenuStrip1
         '
