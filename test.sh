@@ -12,7 +12,7 @@ export STANDIN_RECORD="$scratch/standin_record.txt" PATH="$PWD/stubs:$PATH"
 bash stubs/standins.sh start
 trap 'bash stubs/standins.sh stop' EXIT
 set +e
-xvfb-run -a -s "-screen 0 1600x1000x24" dotnet test CSV2Shipcloud.slnx --no-build 2>&1 | tee "$scratch/test.log"
+timeout --foreground 2400 xvfb-run -a -s "-screen 0 1600x1000x24" dotnet test CSV2Shipcloud.slnx --no-build 2>&1 | tee "$scratch/test.log"
 status=${PIPESTATUS[0]}
 set -e
 passed=$(grep -o 'Passed: *[0-9]*' "$scratch/test.log" | awk '{s+=$2} END {print s+0}')

@@ -67,6 +67,8 @@ Public Module TestHost
             .TrimValues = True
             .Scanmode = False
             .GridColumnIndexes = Nothing
+            ' Saved, so that the settings upgrade at the window's start reloads these values.
+            .Save()
         End With
         Return root
     End Function
@@ -77,14 +79,14 @@ Public Module TestHost
     ''' </summary>
     Public Function OpenMainForm(Optional answers As ModalAnswers = Nothing) As frmCSV2Shipcloud
         Dim form As New frmCSV2Shipcloud()
-        Dim own As Boolean = answers Is Nothing
-        If own Then answers = New ModalAnswers()
-        Try
-            form.Show()
-            Pump(Function() answers.Messages.Any(Function(m) m.Text = LicenseStatus))
-        Finally
-            If own Then answers.Dispose()
-        End Try
+        If answers Is Nothing Then
+            ' Answers No to any message box for as long as the window is open.
+            Dim own As New ModalAnswers()
+            AddHandler form.FormClosed, Sub() own.Dispose()
+            answers = own
+        End If
+        form.Show()
+        Pump(Function() answers.Messages.Any(Function(m) m.Text = LicenseStatus))
         Return form
     End Function
 
