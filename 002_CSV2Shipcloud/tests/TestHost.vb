@@ -85,6 +85,12 @@ Public Module TestHost
             AddHandler form.FormClosed, Sub() own.Dispose()
             answers = own
         End If
+        ' Dialogs a failed test left open go with the window.
+        AddHandler form.FormClosed, Sub()
+                                        For Each other In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot form).ToList()
+                                            other.Close()
+                                        Next
+                                    End Sub
         form.Show()
         Pump(Function() answers.Messages.Any(Function(m) m.Text = LicenseStatus))
         Return form
