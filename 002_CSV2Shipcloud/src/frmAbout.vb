@@ -21,12 +21,12 @@ Public Class frmAbout
         MaximizeBox = False
         MinimizeBox = False
         StartPosition = FormStartPosition.CenterParent
-        Text = "Über " & Application.ProductName
+        Text = "Über " & My.Application.Info.ProductName
     End Sub
 
     Private Sub frmAbout_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        lblProductName.Text = Application.ProductName
-        lblVersion.Text = "Version " & Application.ProductVersion
-        lblCopyright.Text = "© " & Application.CompanyName
+        lblProductName.Text = My.Application.Info.ProductName
+        lblVersion.Text = "Version " & My.Application.Info.Version.ToString
+        lblCopyright.Text = "© " & My.Application.Info.CompanyName
     End Sub
 End Class
