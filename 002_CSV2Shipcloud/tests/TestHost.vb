@@ -122,6 +122,13 @@ Public Module TestHost
         GetType(Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(timer, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Raises a control's LostFocus, as leaving it does.
+    ''' </summary>
+    Public Sub Leave(control As Control)
+        GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
+    End Sub
+
     Public Function RowsOf(form As frmCSV2Shipcloud) As List(Of DataSetShippings.ShippingsRow)
         Return form.DataSetShippings.Shippings.Rows.Cast(Of DataSetShippings.ShippingsRow).ToList()
     End Function
