@@ -328,7 +328,7 @@ Partial Public Class frmCSV2Shipcloud
         End If
     End Sub
 
-    Private Sub cmdOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOutput.Click
         Try
             FolderBrowserDialog1.SelectedPath = txtOutput.Text
         Catch ex As Exception
