@@ -1,8 +1,9 @@
 #!/usr/bin/env python3
 """Points the program's user settings at the stand-ins: writes the given NAME=VALUE pairs into the
 user.config that Mono's settings provider reads for the given program, keeping every other value.
+A pair written ?NAME=VALUE is set only while that setting is empty.
 
-    point_settings.py /path/CSV2Shipcloud.exe APIBase=localhost:8443 ...
+    point_settings.py /path/CSV2Shipcloud.exe APIBase=localhost:8443 ?Eingabeverzeichnis=/tmp/in ...
 """
 import hashlib, os, sys
 import xml.etree.ElementTree as ET
@@ -33,10 +34,14 @@ def main():
     section = tree.getroot().find("userSettings/" + SECTION)
     for pair in sys.argv[2:]:
         name, value = pair.split("=", 1)
+        only_if_empty = name.startswith("?")
+        name = name.lstrip("?")
         setting = section.find("setting[@name='%s']" % name)
         if setting is None:
             setting = ET.SubElement(section, "setting", name=name, serializeAs="String")
             ET.SubElement(setting, "value")
+        if only_if_empty and (setting.find("value").text or "").strip():
+            continue
         setting.find("value").text = value
     tree.write(path, encoding="utf-8", xml_declaration=True)
 
