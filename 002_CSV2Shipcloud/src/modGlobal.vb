@@ -43,8 +43,9 @@ Public Module modGlobal
     Public LicenseDemoTime As Date = Date.MinValue
 
     ''' <summary>
-    ''' Writes the text to the log file through log4net and, except for Log_ONLY_TO_FILE, adds it
-    ''' to the Protokoll grid of the open main window.
+    ''' Writes the text to the log file through log4net (debug lines only where its level allows
+    ''' them) and, except for debug and Log_ONLY_TO_FILE lines, adds it to the Protokoll grid of the
+    ''' open main window.
     ''' </summary>
     Public Sub Log(ByVal Text As String, ByVal Type As LogType)
         Select Case Type
@@ -59,7 +60,7 @@ Public Module modGlobal
             Case Else
                 myLogger.Info(Text)
         End Select
-        If Type = LogType.Log_ONLY_TO_FILE Then Return
+        If Type = LogType.Log_ONLY_TO_FILE OrElse Type = LogType.Log_Debug Then Return
         Try
             For Each myForm As Form In Application.OpenForms
                 Dim myMainForm = TryCast(myForm, frmCSV2Shipcloud)
