@@ -86,13 +86,21 @@ Public Class LicenseUpdateTests
     Public Sub UnreachableUpdateServerIsOnlyLogged()
         ResetEnvironment()
         Settings.UpdateCheckURL = "http://localhost:1/version.txt"
-        Dim form = OpenMainForm()
-        Try
-            CallPrivate(form, "TimerUpdateCheck_Tick", form, EventArgs.Empty)
-            Assert.Contains(form.lstBoxLog.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(2).Value).StartsWith("Fehler beim Versionscheck"))
-        Finally
-            form.Close()
-        End Try
+        Using answers As New ModalAnswers()
+            Dim form = OpenMainForm(answers)
+            Try
+                Dim title = form.Text
+                answers.Messages.Clear()
+                CallPrivate(form, "TimerUpdateCheck_Tick", form, EventArgs.Empty)
+                Assert.Equal(title, form.Text)
+                Assert.Empty(answers.Messages)
+                Using reader As New StreamReader(New FileStream(GetDataDir() & "csv2shipcloud.log", FileMode.Open, FileAccess.Read, FileShare.ReadWrite), Text.Encoding.Default)
+                    Assert.Contains("DEBUG Fehler beim Versionscheck", reader.ReadToEnd())
+                End Using
+            Finally
+                form.Close()
+            End Try
+        End Using
     End Sub
 
     <Fact>
