@@ -92,12 +92,6 @@ Partial Public Class DataSetShippings
             Columns.Add("APIKey", GetType(String))
         End Sub
 
-        Default Public ReadOnly Property Item(index As Integer) As ShippingsRow
-            Get
-                Return CType(Rows(index), ShippingsRow)
-            End Get
-        End Property
-
         Protected Overrides Function NewRowFromBuilder(builder As DataRowBuilder) As DataRow
             Return New ShippingsRow(builder)
         End Function
@@ -755,15 +749,6 @@ Partial Public Class DataSetShippings
             End Set
         End Property
 
-        Public Property CreateNow As Boolean
-            Get
-                If IsNull("CreateNow") Then Throw New StrongTypingException("The value for column 'CreateNow' in table 'Shippings' is DBNull.", Nothing)
-                Return CType(Me("CreateNow"), Boolean)
-            End Get
-            Set
-                Me("CreateNow") = Value
-            End Set
-        End Property
 
         Public Property APIKey As String
             Get

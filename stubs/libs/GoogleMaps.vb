@@ -122,7 +122,7 @@ Namespace Google.Maps.Geocoding
         ''' "ROOFTOP" becomes Rooftop, "postal_code" becomes PostalCode; unknown names become Unknown.
         ''' </summary>
         Private Shared Function ToEnum(Of T As Structure)(name As String) As T
-            Dim value As T
+            Dim value As T = Nothing
             If [Enum].TryParse(If(name, "").Replace("_", ""), True, value) Then Return value
             Return Nothing
         End Function
