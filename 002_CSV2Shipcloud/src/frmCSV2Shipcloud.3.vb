@@ -58,11 +58,10 @@ Partial Public Class frmCSV2Shipcloud
                             ' empty work-folder text makes Substring throw, which the catch below
                             ' logs.
                             If txtArbeitsverzeichnis.Text.Substring(txtArbeitsverzeichnis.Text.Length - 1, 1) <> "\" Then txtArbeitsverzeichnis.Text = txtArbeitsverzeichnis.Text & "\"
-                            ' The name is unique only to the second and has no zero padding. For
-                            ' hour 9, minute 7 and second 10 the time part is "9710". A second
-                            ' file moved in the same second hits an existing name, MoveTo throws,
-                            ' and the catch below logs it.
-                            Dim strNewFile As String = txtArbeitsverzeichnis.Text & Now.Year.ToString & "-" & Now.Month.ToString & "-" & Now.Day.ToString & "-" & Now.Hour.ToString.ToString & Now.Minute.ToString & Now.Second.ToString & ".csv"
+                            ' The time part has no zero padding: for hour 9, minute 7 and second 10
+                            ' it is "9710". The input file's name follows it, so files moved in the
+                            ' same second get names of their own.
+                            Dim strNewFile As String = txtArbeitsverzeichnis.Text & Now.Year.ToString & "-" & Now.Month.ToString & "-" & Now.Day.ToString & "-" & Now.Hour.ToString.ToString & Now.Minute.ToString & Now.Second.ToString & "-" & IO.Path.GetFileNameWithoutExtension(dra.Name) & ".csv"
                             Log("Verschoben zu: " & strNewFile, LogType.Log_Info)
                             ' FileInfo.MoveTo repoints dra at the new path, so the FileStream
                             ' below opens the copy in the work folder. If the move throws, dra

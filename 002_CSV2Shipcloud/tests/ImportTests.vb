@@ -146,8 +146,6 @@ Public Class ImportTests
             RunWorker(form)
             Assert.Equal({"R-500", "R-501"}, RowsOf(form).Select(Function(r) r.Reference_Number).OrderBy(Function(r) r))
 
-            ' The work copy's name changes once a second.
-            Threading.Thread.Sleep(1100)
             Drop(root, "b.csv", Encoding.UTF8, "carrier;to[last_name];to[city];reference_number", "dhl;Muster;Dresden;R-502")
             RunWorker(form)
             Assert.Equal(2, RowsOf(form).Count)
