@@ -5,7 +5,6 @@ Imports CSV2Shipcloud
 ''' address check against the geocoding stand-in and the scale button.
 ''' </summary>
 Public Class EditDialogTests
-    Private Shared ReadOnly RepositoryRoot As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", ".."))
 
     Private Shared Sub FillRecipient(dialog As frmEdit)
         dialog.lstCarrier.Text = "dhl"

@@ -5,7 +5,6 @@ Imports CSV2Shipcloud
 ''' update stand-in, and the About dialog.
 ''' </summary>
 Public Class LicenseUpdateTests
-    Private Shared ReadOnly RepositoryRoot As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", ".."))
 
     ''' <summary>
     ''' Starts the built program in its own data folders, with its settings pointed at the stand-ins
@@ -94,9 +93,7 @@ Public Class LicenseUpdateTests
                 CallPrivate(form, "TimerUpdateCheck_Tick", form, EventArgs.Empty)
                 Assert.Equal(title, form.Text)
                 Assert.Empty(answers.Messages)
-                Using reader As New StreamReader(New FileStream(GetDataDir() & "csv2shipcloud.log", FileMode.Open, FileAccess.Read, FileShare.ReadWrite), Text.Encoding.Default)
-                    Assert.Contains("DEBUG Fehler beim Versionscheck", reader.ReadToEnd())
-                End Using
+                Assert.Contains("DEBUG Fehler beim Versionscheck", ReadLogFile())
             Finally
                 form.Close()
             End Try

@@ -110,11 +110,9 @@ Public Class MainFormTests
             Dim lines = form.lstBoxLog.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value) & ": " & CStr(r.Cells(2).Value)).ToList()
             Assert.Contains("Warning: sichtbar " & marker, lines)
             Assert.DoesNotContain(lines, Function(l) l.Contains("nur Datei " & marker))
-            Using reader As New StreamReader(New FileStream(GetDataDir() & "csv2shipcloud.log", FileMode.Open, FileAccess.Read, FileShare.ReadWrite), Text.Encoding.Default)
-                Dim logFile = reader.ReadToEnd()
-                Assert.Contains("WARN  sichtbar " & marker, logFile)
-                Assert.Contains("INFO  nur Datei " & marker, logFile)
-            End Using
+            Dim logFile = ReadLogFile()
+            Assert.Contains("WARN  sichtbar " & marker, logFile)
+            Assert.Contains("INFO  nur Datei " & marker, logFile)
         Finally
             form.Close()
         End Try

@@ -10,6 +10,7 @@ Imports CSV2Shipcloud
 Public Module TestHost
     Public Const ApiKey As String = "TESTKEY-0001"
     Public Const OtherApiKey As String = "TESTKEY-0002"
+    Public ReadOnly RepositoryRoot As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", ".."))
     Public ReadOnly StandinRecord As String = If(Environment.GetEnvironmentVariable("STANDIN_RECORD"), "/tmp/standin_record.txt")
 
     Friend ReadOnly Property Settings As Global.CSV2Shipcloud.My.MySettings
@@ -128,6 +129,15 @@ Public Module TestHost
     Public Sub Leave(control As Control)
         GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' The log file as log4net has written it so far.
+    ''' </summary>
+    Public Function ReadLogFile() As String
+        Using reader As New StreamReader(New FileStream(GetDataDir() & "csv2shipcloud.log", FileMode.Open, FileAccess.Read, FileShare.ReadWrite), Text.Encoding.Default)
+            Return reader.ReadToEnd()
+        End Using
+    End Function
 
     Public Function RowsOf(form As frmCSV2Shipcloud) As List(Of DataSetShippings.ShippingsRow)
         Return form.DataSetShippings.Shippings.Rows.Cast(Of DataSetShippings.ShippingsRow).ToList()
