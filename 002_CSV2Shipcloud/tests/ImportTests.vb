@@ -49,9 +49,7 @@ Public Class ImportTests
             Assert.Equal({"notes.pdf"}, Directory.GetFiles(Path.Combine(root, "in")).Select(Function(f) Path.GetFileName(f)))
             Assert.Single(Directory.GetFiles(Path.Combine(root, "work"), "*.csv"))
             Assert.Contains(form.lstBoxLog.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(2).Value).StartsWith("Warnung! Datei hat nicht die Endung CSV, übersprungen: notes.pdf"))
-            Dim saved As New DataSetShippings()
-            saved.ReadXml(GetShippingsXMLPath())
-            Assert.Equal(2, saved.Shippings.Rows.Count)
+            Assert.Equal(2, SavedShipments().Rows.Count)
         Finally
             form.Close()
         End Try
@@ -248,9 +246,7 @@ Public Class ImportTests
                 Assert.True(File.Exists(labels(1)))
 
                 Assert.Equal({kept.ID}, RowsOf(form).Select(Function(r) r.ID))
-                Dim saved As New DataSetShippings()
-                saved.ReadXml(GetShippingsXMLPath())
-                Assert.Equal(1, saved.Shippings.Rows.Count)
+                Assert.Equal(1, SavedShipments().Rows.Count)
             Finally
                 form.Close()
             End Try
@@ -271,9 +267,7 @@ Public Class ImportTests
                 answers.Answer = DialogResult.Yes
                 form.AlleEinträgeLöschenToolStripMenuItem.PerformClick()
                 Assert.Empty(RowsOf(form))
-                Dim saved As New DataSetShippings()
-                saved.ReadXml(GetShippingsXMLPath())
-                Assert.Equal(0, saved.Shippings.Rows.Count)
+                Assert.Equal(0, SavedShipments().Rows.Count)
             Finally
                 form.Close()
             End Try

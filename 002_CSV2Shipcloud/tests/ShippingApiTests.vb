@@ -65,9 +65,7 @@ Public Class ShippingApiTests
             Assert.Equal({"ref;tracking", "R-700;" & row.Tracking_Number}, output)
             Assert.Contains("SumatraPDF.exe " & row.Label_Path & " -print-to-default", File.ReadAllText(StandinRecord))
 
-            Dim saved As New DataSetShippings()
-            saved.ReadXml(GetShippingsXMLPath())
-            Assert.Equal(row.Shipcloud_ID, saved.Shippings.Rows.Find(row.ID)("Shipcloud_ID"))
+            Assert.Equal(row.Shipcloud_ID, SavedShipments().Rows.Find(row.ID)("Shipcloud_ID"))
         Finally
             form.Close()
         End Try

@@ -139,6 +139,15 @@ Public Module TestHost
         End Using
     End Function
 
+    ''' <summary>
+    ''' The shipments as saved in shippings.xml.
+    ''' </summary>
+    Public Function SavedShipments() As DataSetShippings.ShippingsDataTable
+        Dim saved As New DataSetShippings()
+        saved.ReadXml(GetShippingsXMLPath())
+        Return saved.Shippings
+    End Function
+
     Public Function RowsOf(form As frmCSV2Shipcloud) As List(Of DataSetShippings.ShippingsRow)
         Return form.DataSetShippings.Shippings.Rows.Cast(Of DataSetShippings.ShippingsRow).ToList()
     End Function
