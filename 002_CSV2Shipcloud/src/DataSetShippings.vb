@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Typed data set of the shipment list (table Shippings), kept in shippings.xml in the data folder.
-''' ID is the auto-increment primary key; Label_Created and CreateNow are Boolean, every other
-''' column is text.
+''' ID is the auto-increment primary key; Label_Created and CreateNow are Boolean, pickup_earliest
+''' and pickup_latest are DateTime, every other column is text.
 ''' </summary>
 <Global.System.ComponentModel.DesignerCategory("code")>
 Partial Public Class DataSetShippings
@@ -86,8 +86,8 @@ Partial Public Class DataSetShippings
             Columns.Add("From_Country", GetType(String))
             Columns.Add("Description", GetType(String))
             Columns.Add("From_Phone", GetType(String))
-            Columns.Add("pickup_earliest", GetType(String))
-            Columns.Add("pickup_latest", GetType(String))
+            Columns.Add("pickup_earliest", GetType(DateTime))
+            Columns.Add("pickup_latest", GetType(DateTime))
             Columns.Add("CreateNow", GetType(Boolean))
             Columns.Add("APIKey", GetType(String))
         End Sub
@@ -162,8 +162,8 @@ Partial Public Class DataSetShippings
                 ByVal From_Country As String,
                 ByVal Description As String,
                 ByVal From_Phone As String,
-                ByVal pickup_earliest As String,
-                ByVal pickup_latest As String,
+                ByVal pickup_earliest As DateTime,
+                ByVal pickup_latest As DateTime,
                 ByVal CreateNow As Boolean,
                 ByVal APIKey As String) As ShippingsRow
             Dim row As ShippingsRow = CType(NewRow(), ShippingsRow)
@@ -729,20 +729,20 @@ Partial Public Class DataSetShippings
             End Set
         End Property
 
-        Public Property pickup_earliest As String
+        Public Property pickup_earliest As DateTime
             Get
                 If IsNull("pickup_earliest") Then Throw New StrongTypingException("The value for column 'pickup_earliest' in table 'Shippings' is DBNull.", Nothing)
-                Return CType(Me("pickup_earliest"), String)
+                Return CType(Me("pickup_earliest"), DateTime)
             End Get
             Set
                 Me("pickup_earliest") = Value
             End Set
         End Property
 
-        Public Property pickup_latest As String
+        Public Property pickup_latest As DateTime
             Get
                 If IsNull("pickup_latest") Then Throw New StrongTypingException("The value for column 'pickup_latest' in table 'Shippings' is DBNull.", Nothing)
-                Return CType(Me("pickup_latest"), String)
+                Return CType(Me("pickup_latest"), DateTime)
             End Get
             Set
                 Me("pickup_latest") = Value

@@ -37,12 +37,16 @@ Public Class EditDialogTests
         Using answers As New ModalAnswers()
             Dim form = OpenMainForm(answers)
             Try
+                Dim pickupOffered As Boolean = True
                 answers.OnDialog(Of frmEdit)(Sub(dialog)
+                                                 pickupOffered = dialog.chkUsePickupDate.Checked
                                                  FillRecipient(dialog)
                                                  dialog.txtReferenz.Text = "N-1"
                                                  dialog.OK_Button.PerformClick()
                                              End Sub)
                 form.cmdNewShipping.PerformClick()
+                Assert.False(pickupOffered)
+                Assert.DoesNotContain(form.lstBoxLog.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(2).Value).StartsWith("Error New"))
                 Dim kept = RowsOf(form).Single()
                 Assert.Equal({"N-1", "DE", "2.5", "Marienplatz", "dhl"}, {kept.Reference_Number, kept.To_Country, kept.Package_Weight, kept.To_Street, kept.Carrier})
                 Assert.False(kept.Label_Created)
@@ -57,12 +61,21 @@ Public Class EditDialogTests
                 answers.OnDialog(Of frmEdit)(Sub(dialog)
                                                  FillRecipient(dialog)
                                                  dialog.txtReferenz.Text = "N-2"
+                                                 dialog.chkUsePickupDate.Checked = True
+                                                 dialog.datetimeEarliest.Value = New Date(2026, 12, 17, 8, 0, 0)
+                                                 dialog.datetimeLatest.Value = New Date(2026, 12, 17, 16, 0, 0)
                                                  dialog.cmdSaveAndCreate.PerformClick()
                                              End Sub)
                 form.cmdNewShipping.PerformClick()
                 Dim sent = RowsOf(form).Single(Function(r) r.Reference_Number = "N-2")
                 Assert.True(sent.Label_Created)
                 Assert.True(File.Exists(sent.Label_Path))
+                ' The shipment as the API stand-in keeps it carries the pickup window.
+                Dim request = Net.WebRequest.Create("https://localhost:8443/v1/shipments/" & sent.Shipcloud_ID)
+                request.Headers("Authorization") = "Basic " & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes(ApiKey & ":"))
+                Using reader As New StreamReader(request.GetResponse().GetResponseStream())
+                    Assert.Matches("""pickup_time"": \{""earliest"": ""2026-12-17T08:00:00[^""]*"", ""latest"": ""2026-12-17T16:00:00", reader.ReadToEnd())
+                End Using
             Finally
                 form.Close()
             End Try
@@ -150,12 +163,12 @@ Public Class EditDialogTests
             dialog.datetimeLatest.Value = New Date(2026, 12, 17, 16, 0, 0)
             dialog.OK_Button.PerformClick()
             Assert.Equal({"AT", OtherApiKey}, {row.To_Country, row.APIKey})
-            Assert.Equal(New Date(2026, 12, 17, 8, 0, 0), CDate(row.pickup_earliest))
-            Assert.Equal(New Date(2026, 12, 17, 16, 0, 0), CDate(row.pickup_latest))
+            Assert.Equal({New Date(2026, 12, 17, 8, 0, 0), New Date(2026, 12, 17, 16, 0, 0)}, {row.pickup_earliest, row.pickup_latest})
 
             dialog = New frmEdit(row)
             dialog.Show()
             Assert.True(dialog.chkUsePickupDate.Checked)
+            Assert.Equal({New Date(2026, 12, 17, 8, 0, 0), New Date(2026, 12, 17, 16, 0, 0)}, {dialog.datetimeEarliest.Value, dialog.datetimeLatest.Value})
             Assert.Equal("Österreich - AT", dialog.txtTo_Country.Text)
             dialog.chkUsePickupDate.Checked = False
             dialog.OK_Button.PerformClick()

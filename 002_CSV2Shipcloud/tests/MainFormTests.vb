@@ -6,8 +6,8 @@ Public Class MainFormTests
     Public Sub LoadShowsSavedShipmentsAndSettings()
         Dim root = ResetEnvironment()
         Dim saved As New DataSetShippings()
-        saved.Shippings.AddShippingsRow("dhl", "Acme", "Eva", "Muster", "", "Hauptstraße", "5", "Dresden", "01067", "", "DE", "20", "10", "30", "2", "R-100", "", "", "", "", "", "", False, "", "False", "", "standard", "", "", "", "EUR", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", False, "")
-        saved.Shippings.AddShippingsRow("dpd", "", "Max", "Mustermann", "", "Marienplatz", "8", "München", "80331", "", "DE", "20", "10", "30", "3", "R-101", "", "", "", "", "", "", False, "", "False", "", "standard", "", "", "", "EUR", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", False, "")
+        saved.Shippings.AddShippingsRow("dhl", "Acme", "Eva", "Muster", "", "Hauptstraße", "5", "Dresden", "01067", "", "DE", "20", "10", "30", "2", "R-100", "", "", "", "", "", "", False, "", "False", "", "standard", "", "", "", "EUR", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", Date.MinValue, Date.MinValue, False, "")
+        saved.Shippings.AddShippingsRow("dpd", "", "Max", "Mustermann", "", "Marienplatz", "8", "München", "80331", "", "DE", "20", "10", "30", "3", "R-101", "", "", "", "", "", "", False, "", "False", "", "standard", "", "", "", "EUR", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", Date.MinValue, Date.MinValue, False, "")
         saved.WriteXml(GetShippingsXMLPath())
         Settings.ScanInterval = 4321
 
