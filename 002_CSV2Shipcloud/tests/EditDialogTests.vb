@@ -71,9 +71,7 @@ Public Class EditDialogTests
                 Assert.True(sent.Label_Created)
                 Assert.True(File.Exists(sent.Label_Path))
                 ' The shipment as the API stand-in keeps it carries the pickup window.
-                Dim request = Net.WebRequest.Create("https://localhost:8443/v1/shipments/" & sent.Shipcloud_ID)
-                request.Headers("Authorization") = "Basic " & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes(ApiKey & ":"))
-                Using reader As New StreamReader(request.GetResponse().GetResponseStream())
+                Using reader As New StreamReader(ShipmentRequest(sent.Shipcloud_ID, ApiKey).GetResponse().GetResponseStream())
                     Assert.Matches("""pickup_time"": \{""earliest"": ""2026-12-17T08:00:00[^""]*"", ""latest"": ""2026-12-17T16:00:00", reader.ReadToEnd())
                 End Using
             Finally

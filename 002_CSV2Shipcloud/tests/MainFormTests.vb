@@ -179,10 +179,8 @@ Public Class MainFormTests
             CallPrivate(form, "cmdCreateLabel_Click", form, EventArgs.Empty)
             Assert.True(row.Label_Created)
             Dim ask = Function(key As String) As Integer
-                          Dim request = CType(Net.WebRequest.Create("https://localhost:8443/v1/shipments/" & row.Shipcloud_ID), Net.HttpWebRequest)
-                          request.Headers("Authorization") = "Basic " & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes(key & ":"))
                           Try
-                              Using response = CType(request.GetResponse(), Net.HttpWebResponse)
+                              Using response = CType(ShipmentRequest(row.Shipcloud_ID, key).GetResponse(), Net.HttpWebResponse)
                                   Return response.StatusCode
                               End Using
                           Catch ex As Net.WebException

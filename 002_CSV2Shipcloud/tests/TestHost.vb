@@ -148,6 +148,15 @@ Public Module TestHost
         Return saved.Shippings
     End Function
 
+    ''' <summary>
+    ''' A request for a shipment kept by the API stand-in, authorised with the given key.
+    ''' </summary>
+    Public Function ShipmentRequest(shipcloudId As String, key As String) As Net.HttpWebRequest
+        Dim request = CType(Net.WebRequest.Create("https://localhost:8443/v1/shipments/" & shipcloudId), Net.HttpWebRequest)
+        request.Headers("Authorization") = "Basic " & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes(key & ":"))
+        Return request
+    End Function
+
     Public Function RowsOf(form As frmCSV2Shipcloud) As List(Of DataSetShippings.ShippingsRow)
         Return form.DataSetShippings.Shippings.Rows.Cast(Of DataSetShippings.ShippingsRow).ToList()
     End Function
