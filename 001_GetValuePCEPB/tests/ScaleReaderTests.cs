@@ -14,6 +14,8 @@ namespace Get_Value_PCEPB.Tests
 		static string RunReader(params string[] args)
 		{
 			var info = new ProcessStartInfo("dotnet") { RedirectStandardOutput = true, UseShellExecute = false };
+			// A German system, whose culture reads a point as a group separator.
+			info.Environment["LC_ALL"] = "de_DE.UTF-8";
 			info.ArgumentList.Add(Path.Combine(AppContext.BaseDirectory, "Get_Value_PCEPB.dll"));
 			foreach (var arg in args) info.ArgumentList.Add(arg);
 			using var process = Process.Start(info);
@@ -44,6 +46,7 @@ namespace Get_Value_PCEPB.Tests
 		public void GramsAreReadAsKilograms()
 		{
 			Assert.Equal("1.25", ReadScale("1250", "g"));
+			Assert.Equal("1.2505", ReadScale("1250.5", "g"));
 		}
 
 		[Fact]

@@ -2,6 +2,7 @@ using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Collections.ObjectModel;
+using System.Globalization;
 using System.IO.Ports;
 
 namespace Get_Value_PCEPB
@@ -44,9 +45,10 @@ namespace Get_Value_PCEPB
 					.Replace("kg", "");
 				if (text.Contains("g"))
 				{
-					double num = Conversions.ToDouble(text.Replace("g", ""));
-					// Grams become kilograms, e.g. "1250g" gives 1.25; a decimal comma is replaced
-					// by a point so the output is culture-independent.
+					double num = double.Parse(text.Replace("g", ""), CultureInfo.InvariantCulture);
+					// Grams become kilograms, e.g. "1250g" gives 1.25; the scale's decimal point is
+					// read in any culture, and a decimal comma in the output is replaced by a point
+					// so the output is culture-independent.
 					text = (num / 1000.0).ToString().Replace(",", ".");
 				}
 			}
