@@ -581,7 +581,7 @@ Public Class Shipcloud_Shipping
     ''' Baut den Json String der weiter verarbeitet wird
     ''' </summary>
     ''' <returns></returns>
-    Public Function CreateJSON() As String
+    Public Function CreateJSON(Optional CreateLabel As Boolean = True) As String
         ' Builds the JSON by hand. Only double quotes are stripped from text values. Backslashes
         ' and control characters pass through unescaped, so they reach the body as is.
         Log("CreateJSON()", LogType.Log_Debug)
@@ -696,10 +696,12 @@ Public Class Shipcloud_Shipping
                 .AppendLine("   " & """reference_number""" & ": " & """" & Reference_Number.Trim.Replace("""", "") & """" & ",")
                 .AppendLine("   " & """notification_email""" & ": " & """" & Notification_Email.Trim.Replace("""", "") & """" & ",")
                 Try
-                    ' A setting of two or more characters is inserted lowercased and unquoted, so
-                    ' it must read true or false. An empty or one-character setting, or any error
-                    ' reading it, sends true.
-                    If My.Settings.create_shipping_label.Length > 1 Then
+                    ' Without CreateLabel, false is sent. Otherwise a setting of two or more
+                    ' characters is inserted lowercased and unquoted, so it must read true or false.
+                    ' An empty or one-character setting, or any error reading it, sends true.
+                    If Not CreateLabel Then
+                        .AppendLine("   " & """create_shipping_label""" & ": " & "false")
+                    ElseIf My.Settings.create_shipping_label.Length > 1 Then
                         .AppendLine("   " & """create_shipping_label""" & ": " & My.Settings.create_shipping_label.ToLower)
                     Else
                         .AppendLine("   " & """create_shipping_label""" & ": " & "true")
@@ -763,7 +765,7 @@ Public Class Shipcloud_Shipping
                     Return False
                 End If
 
-                Dim body As String = CreateJSON()
+                Dim body As String = CreateJSON(CreateLabel)
                 'AffiliateID
                 .AddParameter("Affiliate-ID", "<AFFILIATE_ID>", RestSharp.ParameterType.HttpHeader)
                 ' With ParameterType.RequestBody, RestSharp uses the parameter name as the content
@@ -774,9 +776,10 @@ Public Class Shipcloud_Shipping
             ' Stored before it is evaluated, so the raw response is available after success and
             ' after failure.
             Me.Shipcloud_Response = (_Shipcloud_Response.Content)
-            'Quick and dirty: RestSharp liefert kein Errorcode. Prüfung auf "err"
-            If _Shipcloud_Response.Content.ToString.ToLower.Contains("err") Or _Shipcloud_Response.Content.ToString.ToLower.Contains("access denied") Then
-                ErrorString = _Shipcloud_Response.Content
+            ' A reply with "err" or "access denied", an HTTP error status or no reply at all (the
+            ' network error's text is then the error) is a failure.
+            If _Shipcloud_Response.Content.ToString.ToLower.Contains("err") Or _Shipcloud_Response.Content.ToString.ToLower.Contains("access denied") Or Not _Shipcloud_Response.IsSuccessful Then
+                ErrorString = _Shipcloud_Response.Content & _Shipcloud_Response.ErrorMessage
                 Me.Success = False
                 Return False
             End If

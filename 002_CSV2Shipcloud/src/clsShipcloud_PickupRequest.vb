@@ -91,10 +91,11 @@ Public Class clsShipcloud_PickupRequest
             Me.Shipcloud_Response = tmpRestResponse.Content
 
             ' Counts as failed if the reply text contains "err" or "access denied" in any case, or
-            ' the status code is above 400.
-            If tmpRestResponse.Content.ToString.ToLower.Contains("err") Or tmpRestResponse.Content.ToString.ToLower.Contains("access denied") Or tmpRestResponse.StatusCode > 400 Then
+            ' the status is an HTTP error or no reply came at all (the network error's text is then
+            ' part of the error).
+            If tmpRestResponse.Content.ToString.ToLower.Contains("err") Or tmpRestResponse.Content.ToString.ToLower.Contains("access denied") Or Not tmpRestResponse.IsSuccessful Then
                 Log("Fehler GetAvailableCarriers(): " & tmpRestResponse.Content & " - " & tmpRestResponse.StatusDescription, LogType.Log_ONLY_TO_FILE)
-                Me.ErrorString = tmpRestResponse.Content & " Status: " & tmpRestResponse.StatusDescription
+                Me.ErrorString = tmpRestResponse.Content & tmpRestResponse.ErrorMessage & " Status: " & tmpRestResponse.StatusDescription
 
                 Me.Success = False
                 Return False
@@ -105,6 +106,8 @@ Public Class clsShipcloud_PickupRequest
 
         Catch ex As Exception
             Log("Exception PickupRequestByCarrier(): " & ex.Message, LogType.Log_ONLY_TO_FILE)
+            Me.ErrorString = ex.Message
+            Me.Success = False
             Return False
         End Try
 

@@ -95,10 +95,10 @@ Partial Public Class frmCSV2Shipcloud
             ' considered, so an error page or empty reply is skipped.
             If myUpdateVersion.Trim.Length() < 12 And myUpdateVersion.Trim.Length > 6 And myProductVersion <> myUpdateVersion Then
                 Try
-                    Dim myUpdateVersionInt As Long
-                    Dim myProductVersionInt As Long
-                    myUpdateVersionInt = CLng(myUpdateVersion.Replace(".", ""))
-                    myProductVersionInt = CLng(myProductVersion.Replace(".", ""))
+                    Dim myUpdateVersionInt As Version
+                    Dim myProductVersionInt As Version
+                    myUpdateVersionInt = New Version(myUpdateVersion)
+                    myProductVersionInt = New Version(myProductVersion)
 
                     If myUpdateVersionInt > myProductVersionInt Then
                         Me.Text = "Shipcloud MultiCarrierClient Version " & Me.ProductVersion & " - NEUE VERSION VERFÜGBAR: " & myUpdateVersion
@@ -113,9 +113,10 @@ Partial Public Class frmCSV2Shipcloud
                             End If
                         End If
                     End If
-                    ' A gap of 100 or more, e.g. 1300 against 1200, forces installation without
-                    ' asking, even when ShowMessage is False, and then closes the form.
-                    If myUpdateVersionInt - myProductVersionInt >= 100 Then
+                    ' A newer major or minor release, e.g. 1.3.0.0 against 1.2.0.0, forces
+                    ' installation without asking, even when ShowMessage is False, and then closes
+                    ' the form.
+                    If myUpdateVersionInt >= New Version(myProductVersionInt.Major, myProductVersionInt.Minor + 1) Then
 
                         'Major release
                         MsgBox("Ein Update von MultiCarrierClient ist notwendig, neue Version wird jetzt installiert!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
@@ -123,7 +124,7 @@ Partial Public Class frmCSV2Shipcloud
                         Me.Close()
                     End If
                 Catch ex As Exception
-
+                    Log("Error Update: " & ex.Message, LogType.Log_Error)
                 End Try
 
             End If
@@ -178,7 +179,7 @@ Partial Public Class frmCSV2Shipcloud
                     File.Copy("shippings.xml", GetShippingsXMLPath)
                     Try
                         Log("Move => " & GetShippingsXMLPath(), LogType.Log_Info)
-                        File.Move("shippings.xml", GetShippingsXMLPath)
+                        File.Delete("shippings.xml")
                     Catch datException As Exception
                         Log(datException.Message, LogType.Log_Error)
                     End Try

@@ -23,7 +23,7 @@ Partial Public Class frmCSV2Shipcloud
             ' The file list was taken before this script runs, so files the script drops into the
             ' input folder are only picked up on a later tick.
             If My.Settings.UseOwnScriptBeforeImport = True Then
-                Log("OwnScriptBeforeImport = True; Starte " & My.Settings.OwnScript, LogType.Log_Debug)
+                Log("OwnScriptBeforeImport = True; Starte " & My.Settings.OwnScriptBeforeImport, LogType.Log_Debug)
                 ShellandWait(My.Settings.OwnScriptBeforeImport, "", 60000)
             End If
 
@@ -59,14 +59,14 @@ Partial Public Class frmCSV2Shipcloud
                             ' logs.
                             If txtArbeitsverzeichnis.Text.Substring(txtArbeitsverzeichnis.Text.Length - 1, 1) <> "\" Then txtArbeitsverzeichnis.Text = txtArbeitsverzeichnis.Text & "\"
                             ' The time part has no zero padding: for hour 9, minute 7 and second 10
-                            ' it is "9710". The input file's name follows it, so files moved in the
-                            ' same second get names of their own.
+                            ' it is "9710". The input file's name follows it, so files of other
+                            ' names moved in the same second get names of their own.
                             Dim strNewFile As String = txtArbeitsverzeichnis.Text & Now.Year.ToString & "-" & Now.Month.ToString & "-" & Now.Day.ToString & "-" & Now.Hour.ToString.ToString & Now.Minute.ToString & Now.Second.ToString & "-" & IO.Path.GetFileNameWithoutExtension(dra.Name) & ".csv"
                             Log("Verschoben zu: " & strNewFile, LogType.Log_Info)
                             ' FileInfo.MoveTo repoints dra at the new path, so the FileStream
-                            ' below opens the copy in the work folder. If the move throws, dra
-                            ' still points at the input file. It is then read from the input
-                            ' folder and, since it stays there, is listed again on the next tick.
+                            ' below opens the copy in the work folder. If the move throws, the
+                            ' file stays in the input folder unread and is tried again on the
+                            ' next tick.
                             dra.MoveTo(strNewFile)
 
                             ' The configured header line goes first, so ReadHeaderRecord takes it
@@ -82,6 +82,7 @@ Partial Public Class frmCSV2Shipcloud
 
                         Catch ex As Exception
                             Log("Fehler beim Verschieben: " & ex.Message, LogType.Log_Error)
+                            Continue For
                         End Try
 
                         ' This open is outside the inner Try. If it fails (for example, the file
@@ -202,10 +203,9 @@ Partial Public Class frmCSV2Shipcloud
                                             ' house number and removed from the street. With a
                                             ' pattern such as \d+\w? on "Hauptstr. 12a", the
                                             ' number becomes "12a" and the street becomes
-                                            ' "Hauptstr.". Replace removes every occurrence of the
-                                            ' matched text, not only the matched spot. An invalid
-                                            ' pattern throws in the constructor and leaves both
-                                            ' fields unchanged.
+                                            ' "Hauptstr.". Only the matched spot is removed. An
+                                            ' invalid pattern throws in the constructor and leaves
+                                            ' both fields unchanged.
                                             If .To_Street_No.Trim = "" And My.Settings.StreetNumberAuto = True Then
                                                 Log("Street-Number empty and StreetNumberAuto = true : " & My.Settings.StreetNumberRegexp, LogType.Log_Info)
                                                 Try
@@ -214,7 +214,7 @@ Partial Public Class frmCSV2Shipcloud
                                                     If m.Success Then
                                                         Log("Match: " & m.Value, LogType.Log_Info)
                                                         .To_Street_No = m.Value
-                                                        .To_Street = .To_Street.Replace(.To_Street_No, "").Trim
+                                                        .To_Street = .To_Street.Remove(m.Index, m.Length).Trim
                                                         Log("New .to_street: " & .To_Street, LogType.Log_Info)
                                                     End If
                                                 Catch ex As Exception

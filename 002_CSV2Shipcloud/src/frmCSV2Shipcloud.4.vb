@@ -113,7 +113,7 @@ Partial Public Class frmCSV2Shipcloud
     ''' </summary>
     Private Sub cmdArbeitsverzeichnis_Click(sender As Object, e As EventArgs) Handles cmdArbeitsverzeichnis.Click
         Try
-            Me.FolderBrowserDialog1.RootFolder = CInt(Me.txtArbeitsverzeichnis.Text)
+            Me.FolderBrowserDialog1.SelectedPath = Me.txtArbeitsverzeichnis.Text
         Catch ex As Exception
 
         End Try

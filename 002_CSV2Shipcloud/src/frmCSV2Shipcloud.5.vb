@@ -130,7 +130,7 @@ Partial Public Class frmCSV2Shipcloud
             CheckCellLenghts(i, "to_last_name", 30)
             CheckCellLenghts(i, "to_street", 30)
             CheckCellLenghts(i, "to_street_no", 5)
-            CheckCellLenghts(i, "to_company", 30)
+            CheckCellLenghts(i, "to_city", 30)
             CheckCellLenghts(i, "to_zip_code", 5)
 
             ' An empty dimension is marked red. A filled one is reset to the default colour, so

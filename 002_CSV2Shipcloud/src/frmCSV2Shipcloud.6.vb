@@ -270,6 +270,8 @@ Partial Public Class frmCSV2Shipcloud
 
 
                             End If
+                            ' The shipment exists on the service, with or without the label file.
+                            Return True
 
                         Else
                             ' On a service error only the error text is stored; Label_Created and

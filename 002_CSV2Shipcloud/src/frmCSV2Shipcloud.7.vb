@@ -127,9 +127,8 @@ Partial Public Class frmCSV2Shipcloud
 
     End Sub
     Private Sub txtValueSeparatorCSVIn_TextChanged(sender As Object, e As EventArgs) Handles txtValueSeparatorCSVIn.TextChanged
-        ' The length is checked on the trimmed text, so blank or multi-character input is
-        ' rejected.
-        If (txtValueSeparatorCSVIn.Text.Trim.Length = 1) Then
+        ' Exactly one character is taken, a tab too; empty or multi-character input is rejected.
+        If (txtValueSeparatorCSVIn.Text.Length = 1) Then
             My.Settings.ValueSeparatorCSVIn = txtValueSeparatorCSVIn.Text
             My.Settings.Save()
         Else
@@ -549,6 +548,7 @@ Partial Public Class frmCSV2Shipcloud
             Next
 
         End If
+        FRM.Dispose()
 
         ' Runs after every close, so the list matches the file after Cancel too.
         RestoreAPIKeys()

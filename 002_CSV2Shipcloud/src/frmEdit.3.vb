@@ -16,7 +16,7 @@ Partial Public Class frmEdit
             Dim request As New Google.Maps.Geocoding.GeocodingRequest()
             Dim CountryAddon As String = ""
             ' Country text containing " - " is kept untrimmed; anything else is trimmed. Only the
-            ' plain two-letter codes below are replaced.
+            ' plain two-letter codes below are replaced; any other text follows a comma as it is.
             If txtTo_Country.Text.Contains(" - ") And txtTo_Country.Text.Trim.Length > 4 Then
                 CountryAddon = txtTo_Country.Text
             Else
@@ -34,6 +34,8 @@ Partial Public Class frmEdit
                     CountryAddon = ", Frankreich"
                 Case "pl"
                     CountryAddon = ", Polen"
+                Case Else
+                    CountryAddon = ", " & CountryAddon
             End Select
             request.Address = txtTo_Street.Text & " " & txtTo_Street_No.Text & ", " & txtTo_Zip.Text & " " & txtTo_City.Text & CountryAddon
             request.Sensor = False
@@ -195,6 +197,7 @@ Partial Public Class frmEdit
         Using myStreamReader As System.IO.StreamReader = myProcess.StandardOutput
             myString = myStreamReader.ReadToEnd()
         End Using
+        myProcess.Close()
 
 
         ' ReadToEnd blocks until the script closes its output. The length is tested before

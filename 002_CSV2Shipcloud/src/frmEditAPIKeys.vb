@@ -96,6 +96,8 @@ Public Class frmEditAPIKeys
     End Sub
 
     Private Sub grdAPIKeys_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grdAPIKeys.CellContentDoubleClick
+        ' A header double-click has row index -1 and must not read cells.
+        If e.RowIndex < 0 Then Exit Sub
         SelectedAPIKey = grdAPIKeys(0, e.RowIndex).Value
         DialogResult = DialogResult.OK
         Me.Close()

@@ -231,6 +231,12 @@ Public Class EditDialogTests
                             Return dialog.txtQuality.Text
                         End Function
             Assert.Equal("SCHLECHT - Keinerlei Entsprechung gefunden!", check("Nirgendweg", "1", "99999", "Nirgendheim"))
+            ' A country name that is no mapped code follows the city after a comma.
+            dialog.txtTo_Zip.Text = ""
+            dialog.txtTo_City.Text = "Wien"
+            dialog.txtTo_Country.Text = "Österreich"
+            dialog.cmdCheckAdress.PerformClick()
+            Assert.Equal("SCHLECHT - Sehr ungenaue Entsprechung gefunden!", dialog.txtQuality.Text)
             Assert.Equal("GUT - Genaue Entsprechung gefunden!", check("Unter den Linden", "77", "10117", "Berlin"))
             Assert.Equal("OK - Ungefähre Entsprechung gefunden!", check("Unter den Linden", "5", "10117", "Berlin"))
             Assert.Equal("SCHLECHT - Sehr ungenaue Entsprechung gefunden!", check("Gibtsnichtweg", "3", "10117", "Berlin"))

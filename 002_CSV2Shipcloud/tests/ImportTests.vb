@@ -50,6 +50,19 @@ Public Class ImportTests
             Assert.Single(Directory.GetFiles(Path.Combine(root, "work"), "*.csv"))
             Assert.Contains(form.lstBoxLog.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(2).Value).StartsWith("Warnung! Datei hat nicht die Endung CSV, übersprungen: notes.pdf"))
             Assert.Equal(2, SavedShipments().Rows.Count)
+
+            ' A file whose name in the work folder is taken waits in the input folder unread and
+            ' is imported once the move succeeds.
+            Drop(root, "orders.csv", Encoding.UTF8, Header, "dhl;standard;;Ina;Roth;;Hauptstraße;5;Dresden;01067;DE;;R-202;1;10;10;10")
+            Dim taken = Enumerable.Range(0, 5).Select(Function(i) Now.AddSeconds(i)).Select(Function(t) Path.Combine(root, "work", t.Year & "-" & t.Month & "-" & t.Day & "-" & t.Hour & t.Minute & t.Second & "-orders.csv")).ToList()
+            taken.ForEach(Sub(name) File.WriteAllText(name, ""))
+            RunWorker(form)
+            Assert.Equal(2, RowsOf(form).Count)
+            Assert.True(File.Exists(Path.Combine(root, "in", "orders.csv")))
+            taken.ForEach(Sub(name) File.Delete(name))
+            RunWorker(form)
+            Assert.Equal(3, RowsOf(form).Count)
+            Assert.False(File.Exists(Path.Combine(root, "in", "orders.csv")))
         Finally
             form.Close()
         End Try

@@ -78,6 +78,7 @@ Public Class LicenseUpdateTests
     Public Sub TheRunningProgramFlagsOnlyANewerVersion()
         Assert.Contains("Neue Version verfügbar: 2.5.1.0", RunProgramAgainstUpdate("2.5.1.0"))
         Assert.DoesNotContain("Neue Version", RunProgramAgainstUpdate("2.5.0.0"))
+        Assert.DoesNotContain("Neue Version", RunProgramAgainstUpdate("2.4.10.0"))
         Assert.DoesNotContain("Neue Version", RunProgramAgainstUpdate("Wartung bis 12 Uhr"))
     End Sub
 

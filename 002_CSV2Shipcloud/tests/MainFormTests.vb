@@ -148,11 +148,13 @@ Public Class MainFormTests
         File.WriteAllLines(GetDataDir() & "apikeys.txt", {ApiKey & " -- Zentrale", OtherApiKey})
         Using answers As New ModalAnswers()
             Dim listed As New List(Of String)
+            Dim headerClick As Exception = Nothing
             answers.OnDialog(Of frmEditAPIKeys)(Sub(dialog)
                                                     For Each row As DataGridViewRow In dialog.grdAPIKeys.Rows
                                                         If Not row.IsNewRow Then listed.Add(row.Cells(0).Value & "|" & row.Cells(1).Value)
                                                     Next
                                                     dialog.grdAPIKeys(1, 1).Value = "Filiale"
+                                                    headerClick = Record.Exception(Sub() CallPrivate(dialog, "grdAPIKeys_CellContentDoubleClick", dialog.grdAPIKeys, New DataGridViewCellEventArgs(0, -1)))
                                                     CallPrivate(dialog, "grdAPIKeys_CellContentDoubleClick", dialog.grdAPIKeys, New DataGridViewCellEventArgs(0, 1))
                                                 End Sub)
             Dim form = OpenMainForm(answers)
@@ -160,6 +162,7 @@ Public Class MainFormTests
                 form.tabTabmain.SelectedTab = form.tabKonfiguration
                 form.cmdEditAPIKeys.PerformClick()
                 Assert.Equal({ApiKey & "|Zentrale", OtherApiKey & "|"}, listed)
+                Assert.Null(headerClick)
                 Assert.Equal(OtherApiKey, Settings.APIKey)
                 Assert.Equal({ApiKey & " -- Zentrale", OtherApiKey & " -- Filiale"}, File.ReadAllLines(GetDataDir() & "apikeys.txt"))
                 Assert.Equal(OtherApiKey & " -- Filiale", form.txtAPIKey.Text)

@@ -204,6 +204,11 @@ Public Class ShippingApiTests
                 form.cmdPickupRequest.PerformClick()
                 Assert.Contains(answers.Messages, Function(m) m.Caption = "Pickuprequest nicht erfolgreich" AndAlso m.Text.StartsWith("Es konnten keine offenen Sendungen"))
                 Assert.Equal("hermes", Settings.LastPickupcarrier)
+
+                ' A service that cannot be reached books nothing.
+                Settings.APIBase = "localhost:1"
+                form.cmdPickupRequest.PerformClick()
+                Assert.Contains(answers.Messages, Function(m) m.Caption = "Fehler beim Pickuprequest")
             Finally
                 form.Close()
             End Try
@@ -220,6 +225,14 @@ Public Class ShippingApiTests
             Assert.False(row.Label_Created)
             Assert.Contains("service 'express_by_donkey' is not offered by dhl", row.ShipcloudError)
             Assert.Equal(Color.Red, form.grdLabels.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = row.ID).Cells("ShipcloudError").Style.BackColor)
+
+            ' A service that cannot be reached after the dialog's "Label direkt erstellen" (which
+            ' skips the button's API check) creates nothing either.
+            Settings.APIBase = "localhost:1"
+            Dim unreached = AddShipment(form)
+            CallPrivate(form, "CreateShippingFromRow", unreached)
+            Assert.False(unreached.Label_Created)
+            Assert.NotEqual("", unreached.ShipcloudError)
         Finally
             form.Close()
         End Try

@@ -55,7 +55,7 @@ def geocode(query):
     q = query.lower()
     street = [a for a in ADDRESSES if a[0].lower() in q]
     number = [a for a in street if has_token(q, a[1])]
-    place = [a for a in ADDRESSES if has_token(q, a[2]) or a[3].lower() in q]
+    place = [a for a in ADDRESSES if has_token(q, a[2]) or has_token(q, a[3])]
     exact = [a for a in number if a in place]
     if exact:
         return [result(a, "ROOFTOP") for a in exact]
