@@ -1,5 +1,3 @@
-using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Collections.ObjectModel;
 using System.Globalization;
@@ -7,8 +5,7 @@ using System.IO.Ports;
 
 namespace Get_Value_PCEPB
 {
-	[StandardModule]
-	internal sealed class Module1
+	internal static class Module1
 	{
 		[STAThread]
 		public static void Main()
@@ -19,7 +16,7 @@ namespace Get_Value_PCEPB
 				Console.WriteLine("Start with \"Get_Value_PCEPB.exe COMn\" with the virtual COM-Port of your scale");
 				return;
 			}
-			string text = "";
+			string value = "";
 			SerialPort serialPort = null;
 			try
 			{
@@ -31,33 +28,30 @@ namespace Get_Value_PCEPB
 					// A reply is accepted only once two consecutive reads are identical, so an
 					// unstable reading is discarded. A read that times out throws and ends in the
 					// error text.
-					string text2 = serialPort.ReadLine().Replace("\0", "");
-					if (Operators.CompareString(text2, null, false) == 0 || Operators.CompareString(text2, text, false) == 0)
+					string reply = serialPort.ReadLine().Replace("\0", "");
+					if (string.IsNullOrEmpty(reply) || reply == value)
 					{
 						break;
 					}
-					text = text2;
+					value = reply;
 				}
 				// Signs, spaces and the kg unit are stripped, so a negative reading prints as
 				// positive.
-				text = text.Replace("+", "").Replace("-", "").Replace(" ", "")
+				value = value.Replace("+", "").Replace("-", "").Replace(" ", "")
 					.ToLower()
 					.Replace("kg", "");
-				if (text.Contains("g"))
+				if (value.Contains("g"))
 				{
-					double num = double.Parse(text.Replace("g", ""), CultureInfo.InvariantCulture);
+					double grams = double.Parse(value.Replace("g", ""), CultureInfo.InvariantCulture);
 					// Grams become kilograms, e.g. "1250g" gives 1.25; the scale's decimal point is
 					// read in any culture, and a decimal comma in the output is replaced by a point
 					// so the output is culture-independent.
-					text = (num / 1000.0).ToString().Replace(",", ".");
+					value = (grams / 1000.0).ToString().Replace(",", ".");
 				}
 			}
 			catch (Exception ex)
 			{
-				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				text = "ERROR: " + ex2.Message;
-				ProjectData.ClearProjectError();
+				value = "ERROR: " + ex.Message;
 			}
 			finally
 			{
@@ -66,7 +60,7 @@ namespace Get_Value_PCEPB
 					serialPort.Close();
 				}
 			}
-			Console.Write(text);
+			Console.Write(value);
 		}
 	}
 }
