@@ -9,6 +9,15 @@ Imports ShipcloudMCC
 Imports ShipcloudAPINet
 Imports ShipcloudAPINet.Clients
 Imports System.Drawing.Printing
+Imports System.Web
+Imports RestSharp.Extensions
+Imports System.Net.Mail.MailAddress
+Imports log4net
+Imports ShipcloudGALSAREN
+Imports System.Data.Odbc
+Imports ArgsReading
+Imports System.Data.SqlClient
+Imports System.Threading.Thread
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class frmCSV2Shipcloud
