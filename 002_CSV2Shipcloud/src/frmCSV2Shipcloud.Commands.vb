@@ -72,7 +72,7 @@ Partial Public Class frmCSV2Shipcloud
     End Sub
 
     'Menüeinträge
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles mnuChangelog.Click
+    Private Sub mnuChangelog_Click(sender As Object, e As EventArgs) Handles mnuChangelog.Click
         Process.Start("Changelog.txt")
     End Sub
     Private Sub chkAskNever_CheckedChanged(sender As Object, e As EventArgs) Handles chkAskNever.CheckedChanged

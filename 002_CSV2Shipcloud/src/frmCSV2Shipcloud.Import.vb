@@ -61,7 +61,7 @@ Partial Public Class frmCSV2Shipcloud
                             ' The time part has no zero padding: for hour 9, minute 7 and second 10
                             ' it is "9710". The input file's name follows it, so files of other
                             ' names moved in the same second get names of their own.
-                            Dim strNewFile As String = txtArbeitsverzeichnis.Text & Now.Year.ToString & "-" & Now.Month.ToString & "-" & Now.Day.ToString & "-" & Now.Hour.ToString.ToString & Now.Minute.ToString & Now.Second.ToString & "-" & IO.Path.GetFileNameWithoutExtension(dra.Name) & ".csv"
+                            Dim strNewFile As String = txtArbeitsverzeichnis.Text & Now.Year.ToString & "-" & Now.Month.ToString & "-" & Now.Day.ToString & "-" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & "-" & IO.Path.GetFileNameWithoutExtension(dra.Name) & ".csv"
                             Log("Verschoben zu: " & strNewFile, LogType.Log_Info)
                             ' FileInfo.MoveTo repoints dra at the new path, so the FileStream
                             ' below opens the copy in the work folder. If the move throws, the
@@ -608,7 +608,6 @@ Partial Public Class frmCSV2Shipcloud
                                                 'Ask for Input
                                                 If .Package_Height.Trim.Length = 0 Or .Package_Length.Trim.Length = 0 Or .Package_Weight.Trim.Length = 0 Or .Package_Width.Trim.Length = 0 Or My.Settings.AskForData = 2 Then
                                                     'Höhe nicht angegeben
-                                                    Dim drOut As DataRow = CType(dr, DataRow)
                                                     ' ShowDialog runs a modal message loop, and a
                                                     ' Windows Forms timer ticks through that loop on the
                                                     ' UI thread. A timer still running here would
@@ -620,7 +619,7 @@ Partial Public Class frmCSV2Shipcloud
                                                         bTime = True
                                                         DisableTimer()
                                                     End If
-                                                    Using frmEdit As New CSV2Shipcloud.frmEdit(drOut)
+                                                    Using frmEdit As New CSV2Shipcloud.frmEdit(dr)
                                                         frmEdit.ShowDialog()
                                                     End Using
                                                     ' This commits the edits made in the dialog to the

@@ -4,7 +4,7 @@ Imports System.IO
 Imports System.Deployment.Application
 Imports System.Net.Mail
 Imports System.Drawing.Printing
-Imports kbcsv
+Imports Kent.Boogaart.KBCsv
 Imports RestSharp
 Imports CSV2Shipcloud.Shipcloud_API
 Imports System.Data.SqlClient

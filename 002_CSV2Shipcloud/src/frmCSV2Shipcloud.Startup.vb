@@ -34,7 +34,7 @@ Partial Public Class frmCSV2Shipcloud
                 Dim c As DataGridViewColumn = grdLabels.Columns(i)
                 ' This assumes the DisplayIndex values are distinct and run from 0 to
                 ' ColumnCount-1, so every slot is filled exactly once.
-                myColumnOrderIndexes(CInt(c.DisplayIndex)) = i.ToString
+                myColumnOrderIndexes(c.DisplayIndex) = i.ToString
             Next
             ' A fresh collection replaces the stored one, so entries for columns that no longer
             ' exist are not carried over.
